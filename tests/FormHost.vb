@@ -1,7 +1,8 @@
-'Opens Form1 the way the program does, and closes the error boxes that its Zoom shows under
-'Mono (no ActiveX), so that a test does not wait on them.
+'Opens Form1 the way the program does, closes the error boxes that its Zoom shows under Mono (no
+'ActiveX), so that a test does not wait on them, and serves the pages that tests write.
 Friend Module FormHost
     Friend ReadOnly Settings As Global.GaldaLia.My.MySettings = Global.GaldaLia.My.MySettings.Default
+    Friend ReadOnly Site As New PageServer
     Private WithEvents BoxCloser As New Timer With {.Interval = 200}
 
     Private Sub BoxCloser_Tick(sender As Object, e As EventArgs) Handles BoxCloser.Tick
@@ -26,4 +27,44 @@ Friend Module FormHost
             Threading.Thread.Sleep(20)
         End While
     End Sub
+
+    ' The body of the page that the browser shows now.
+    Friend Function Shown(form As Global.GaldaLia.Form1) As String
+        Return If(form.WebBrowser1.Document?.Body?.InnerHtml, "")
+    End Function
 End Module
+
+'The chat site for the tests: pages held in memory, served on 127.0.0.1.
+Friend Class PageServer
+    Private ReadOnly listener As New Net.HttpListener
+    Private ReadOnly pages As New Concurrent.ConcurrentDictionary(Of String, String)
+    Friend ReadOnly Address As String
+
+    Friend Sub New()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Address = "http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        probe.Stop()
+        listener.Prefixes.Add(Address)
+        listener.Start()
+        Dim serve As New Threading.Thread(AddressOf Answer) With {.IsBackground = True}
+        serve.Start()
+    End Sub
+
+    ' Writes the page and returns its address.
+    Friend Function Page(name As String, body As String) As String
+        pages(name) = "<html><body>" & body & "</body></html>"
+        Return Address & name
+    End Function
+
+    Private Sub Answer()
+        Do
+            Dim context = listener.GetContext()
+            Dim html As String = Nothing
+            context.Response.StatusCode = If(pages.TryGetValue(context.Request.Url.AbsolutePath.Substring(1), html), 200, 404)
+            Dim data = Text.Encoding.UTF8.GetBytes(If(html, ""))
+            context.Response.OutputStream.Write(data, 0, data.Length)
+            context.Response.Close()
+        Loop
+    End Sub
+End Class
