@@ -177,7 +177,7 @@ Public Class Form1
         If svcVersion IsNot Nothing Then
             ' This will get the main version (i.e 8,9,10.11) up to the first "." of the version string
             IEVer = svcVersion.ToString.Substring(0, svcVersion.ToString.IndexOf("."c))
-            Select Case IEVer
+            Select Case Val(IEVer) ' compared as a number: as a string, "6" would pass Is >= 11
                 Case "7"
                     ' Windows Internet Explorer 7. Webpages containing standards-based DOCTYPE directives are displayed in IE7 Standards mode.
                     CommandValue = 7000
@@ -226,7 +226,7 @@ Public Class Form1
         If svcVersion IsNot Nothing Then
             ' This will get the main version (i.e 8,9,10.11) up to the first "." of the version string
             IEVer = svcVersion.ToString.Substring(0, svcVersion.ToString.IndexOf("."c))
-            Select Case IEVer
+            Select Case Val(IEVer) ' compared as a number: as a string, "6" would pass Is >= 11
                 Case "7"
                     ' Windows Internet Explorer 7. Webpages containing standards-based DOCTYPE directives are displayed in IE7 Standards mode.
                     CommandValue = 7000

@@ -3,11 +3,16 @@
 Friend Module FormHost
     Friend ReadOnly Settings As Global.GaldaLia.My.MySettings = Global.GaldaLia.My.MySettings.Default
     Friend ReadOnly Site As New PageServer
+    Friend ReadOnly Boxes As New List(Of String)
     Private WithEvents BoxCloser As New Timer With {.Interval = 200}
 
+    ' Closes each message box as Cancel would, and keeps its text.
     Private Sub BoxCloser_Tick(sender As Object, e As EventArgs) Handles BoxCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then f.Close()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Boxes.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                f.Close()
+            End If
         Next
     End Sub
 
