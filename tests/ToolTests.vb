@@ -24,7 +24,7 @@ Public Class ToolTests
     <Fact>
     Public Sub RestartCancelledSaysCancel()
         Using form = OpenForm1("")
-            WaitUntil(Function() False, 1)
+            WaitUntil(Function() False, 1) ' the error boxes of the first resizes come and go
             Boxes.Clear()
             form.Button1.PerformClick()
             Assert.Equal({"Restart?", "Cancel"}, Boxes)

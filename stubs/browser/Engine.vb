@@ -84,7 +84,7 @@ Friend Class Engine
         Return True
     End Function
 
-    Public Sub Reload(option1 As ReloadOption)
+    Public Sub Reload(how As ReloadOption)
         If index >= 0 Then Open(history(index))
     End Sub
 
@@ -93,22 +93,23 @@ Friend Class Engine
     End Sub
 
     ' Fetches the page off the UI thread; a later load or Stop drops one that is still on its way.
-    ' A page that can't be fetched shows the error, as a browser's error page does.
     Private Sub Open(url As String)
         loads += 1
         Dim load As Integer = loads
         RaiseEvent LoadStarted(Me, New LoadStartedEventArgs(url, ""))
-        Threading.ThreadPool.QueueUserWorkItem(
-            Sub(state)
-                Dim html As String = ""
-                Try
-                    If url <> "about:blank" Then html = New Net.WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString(url)
-                Catch ex As System.Exception
-                    html = "<html><body>" & Net.WebUtility.HtmlEncode(ex.Message) & "</body></html>"
-                End Try
-                host.BeginInvoke(Sub() Show(load, url, html))
-            End Sub)
+        Threading.Tasks.Task.Run(Function() Fetch(url)).ContinueWith(
+            Sub(t) host.BeginInvoke(Sub() Show(load, url, t.Result)))
     End Sub
+
+    ' A page that can't be fetched shows the error, as a browser's error page does.
+    Private Shared Function Fetch(url As String) As String
+        If url = "about:blank" Then Return ""
+        Try
+            Return New Net.WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString(url)
+        Catch ex As System.Exception
+            Return "<html><body>" & Net.WebUtility.HtmlEncode(ex.Message) & "</body></html>"
+        End Try
+    End Function
 
     Private Sub Show(load As Integer, url As String, html As String)
         If load <> loads Then Return
