@@ -33,7 +33,7 @@ Public Class Form1
     End Enum
 
     Private Sub SaveVariables()
-        My.Settings.URL_Last = txtAcquiredSpeedLevel.Text
+        My.Settings.URL_Last = entered_url
         My.Settings.Save()
     End Sub
     Private Sub LoadVars()
@@ -199,7 +199,7 @@ Public Class Form1
 
         Dim PathFirst As String = "HKEY_CURRENT_USER\"
         Dim PathSecond As String = "Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION"
-        Dim Apd As String = CType(Registry.CurrentUser.OpenSubKey(PathSecond).GetValue(LocalApplicationName + ".exe"), String)
+        Dim Apd As String = CType(Registry.CurrentUser.OpenSubKey(PathSecond)?.GetValue(LocalApplicationName + ".exe"), String)
         ' The emulation value is written only when it is missing or differs from the detected
         ' mode. That keeps repeated runs from rewriting the registry.
         If Apd Is Nothing OrElse CType(Apd, Integer) <> CommandValue Then ' Getvalue of nothing just returns nothing
@@ -248,7 +248,7 @@ Public Class Form1
 
         Dim Path_First As String = "HKEY_CURRENT_USER\"
         Dim Path_Second As String = "Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION"
-        Dim Absorbable As String = CType(Registry.CurrentUser.OpenSubKey(Path_Second).GetValue(LocalApplicationName + ".exe"), String)
+        Dim Absorbable As String = CType(Registry.CurrentUser.OpenSubKey(Path_Second)?.GetValue(LocalApplicationName + ".exe"), String)
         If Absorbable Is Nothing OrElse CType(Absorbable, Integer) <> CommandValue Then ' Getvalue of nothing just returns nothing
 
             Registry.SetValue(Path_First & Path_Second, LocalApplicationName & ".exe", CommandValue)
@@ -405,9 +405,9 @@ Public Class Form1
                 s3 = s3.Substring(A)
                 A = InStr(s3, ":")
                 d = InStr(s3, "</span>")
-                ' The length is counted the same way as in the nickname loop, so s2 starts just
-                ' after the colon and stops short of "</span>".
-                s2 = s3.Substring(A, d - A - 2)
+                ' d is the "<" of "</span>", one before the "/" that the nickname loop finds, so the
+                ' length is one more and s2 runs from just after the colon up to "</span>".
+                s2 = s3.Substring(A, d - A - 1)
                 RichTextBox2.Text = RichTextBox2.Text & "Lorvera Move: " & s2 & vbNewLine
                 s3 = s3.Substring(d)
             End While

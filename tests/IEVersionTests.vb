@@ -6,21 +6,22 @@ Public Class IEVersionTests
 
     Private Const Emulation = "Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION"
     Private ReadOnly ie As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Internet Explorer")
-    Private ReadOnly emulated As RegistryKey = Registry.CurrentUser.CreateSubKey(Emulation)
-    Private ReadOnly saved As New Dictionary(Of RegistryKey, Dictionary(Of String, Object))
+    Private emulated As RegistryKey = Registry.CurrentUser.CreateSubKey(Emulation)
+    Private ReadOnly saved As New Dictionary(Of String, Dictionary(Of String, Object))
 
     Public Sub New()
         For Each key In {ie, emulated}
-            saved(key) = key.GetValueNames().ToDictionary(Function(n) n, Function(n) key.GetValue(n))
+            saved(key.Name) = key.GetValueNames().ToDictionary(Function(n) n, Function(n) key.GetValue(n))
         Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        emulated = Registry.CurrentUser.CreateSubKey(Emulation) ' again, as a test deletes it
         For Each key In {ie, emulated}
             For Each name In key.GetValueNames()
                 key.DeleteValue(name)
             Next
-            For Each value In saved(key)
+            For Each value In saved(key.Name)
                 key.SetValue(value.Key, value.Value)
             Next
         Next
@@ -38,6 +39,7 @@ Public Class IEVersionTests
 
     <Fact>
     Public Sub EachVersionFamilyWritesItsModeForTheProgramAndItsIDEHost()
+        Registry.CurrentUser.DeleteSubKeyTree(Emulation) ' a user who has no emulation key yet
         Using form = OpenForm1("")
             For Each family In {("7.0.5730.13", 7000), ("8.0.6001.18702", 8888), ("9.0.8112.16421", 9999), ("10.0.9200.16384", 10001), ("11.0.9600.17420", 11001)}
                 Versions(Nothing, family.Item1)
