@@ -6,18 +6,21 @@ Public Class IEVersionTests
 
     Private Const Emulation = "Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION"
     Private ReadOnly ie As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Internet Explorer")
-    Private emulated As RegistryKey = Registry.CurrentUser.CreateSubKey(Emulation)
     Private ReadOnly saved As New Dictionary(Of String, Dictionary(Of String, Object))
 
+    ' The keys that the tests change; the emulation key is opened each time, as a test deletes it.
+    Private Function Keys() As RegistryKey()
+        Return {ie, Registry.CurrentUser.CreateSubKey(Emulation)}
+    End Function
+
     Public Sub New()
-        For Each key In {ie, emulated}
+        For Each key In Keys()
             saved(key.Name) = key.GetValueNames().ToDictionary(Function(n) n, Function(n) key.GetValue(n))
         Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        emulated = Registry.CurrentUser.CreateSubKey(Emulation) ' again, as a test deletes it
-        For Each key In {ie, emulated}
+        For Each key In Keys()
             For Each name In key.GetValueNames()
                 key.DeleteValue(name)
             Next
