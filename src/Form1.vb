@@ -199,10 +199,10 @@ Public Class Form1
 
         Dim PathFirst As String = "HKEY_CURRENT_USER\"
         Dim PathSecond As String = "Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION"
-        Dim Apd As String = CType(Registry.CurrentUser.OpenSubKey(PathSecond)?.GetValue(LocalApplicationName + ".exe"), String)
+        Dim StoredValue As String = CType(Registry.CurrentUser.OpenSubKey(PathSecond)?.GetValue(LocalApplicationName + ".exe"), String)
         ' The emulation value is written only when it is missing or differs from the detected
         ' mode. That keeps repeated runs from rewriting the registry.
-        If Apd Is Nothing OrElse CType(Apd, Integer) <> CommandValue Then ' Getvalue of nothing just returns nothing
+        If StoredValue Is Nothing OrElse CType(StoredValue, Integer) <> CommandValue Then ' Getvalue of nothing just returns nothing
             ' FEATURE_BROWSER_EMULATION is keyed by the executable file name and read when a
             ' process starts. Without an entry, the WebBrowser control renders in IE7 mode.
             Registry.SetValue(PathFirst + PathSecond, LocalApplicationName + ".exe", CommandValue)
@@ -248,8 +248,8 @@ Public Class Form1
 
         Dim Path_First As String = "HKEY_CURRENT_USER\"
         Dim Path_Second As String = "Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION"
-        Dim Absorbable As String = CType(Registry.CurrentUser.OpenSubKey(Path_Second)?.GetValue(LocalApplicationName + ".exe"), String)
-        If Absorbable Is Nothing OrElse CType(Absorbable, Integer) <> CommandValue Then ' Getvalue of nothing just returns nothing
+        Dim StoredValue As String = CType(Registry.CurrentUser.OpenSubKey(Path_Second)?.GetValue(LocalApplicationName + ".exe"), String)
+        If StoredValue Is Nothing OrElse CType(StoredValue, Integer) <> CommandValue Then ' Getvalue of nothing just returns nothing
 
             Registry.SetValue(Path_First & Path_Second, LocalApplicationName & ".exe", CommandValue)
 
