@@ -529,7 +529,6 @@ Public Class Form1
     End Sub
     Private Sub Zoom(ByVal z As Integer)
         Try
-            Dim notclear As Object = Nothing
             ' ExecWB is called late-bound on the underlying ActiveX browser. Optical zoom takes z
             ' as a percentage, and DONTPROMPTUSER applies it without a dialog.
             Dim wb As Object = WebBrowser1.ActiveXInstance
